@@ -117,7 +117,7 @@ Public Class frmSchedInput
             ' Empty or unparseable text makes these conversions throw InvalidCastException, and no
             ' row is added.
             rowNew("Start Time") = CType(txtTime.Text, DateTime)
-            rowNew("Length") = CType(txtLength.Text, Integer)
+            rowNew("Length") = CType(txtLength.Text, Double)
             rowNew("Units") = CType(txtUnits.Text, Double)
         Catch eCast As InvalidCastException
             MsgBox("Unable to add data: " & eCast.Message, , _
@@ -201,12 +201,12 @@ Public Class frmSchedInput
         ' add new student schedule entry
         Dim rowStudentSchedNew As DataRow = tStudentSched.NewRow
         Try
-            rowStudentSchedNew("StudentID") = CType(txtStudentID.Text, Integer)
-            rowStudentSchedNew("CourseID") = CType(txtCourseID.Text, Integer)
+            rowStudentSchedNew("StudentID") = Integer.Parse(txtStudentID.Text)
+            rowStudentSchedNew("CourseID") = Integer.Parse(txtCourseID.Text)
             tStudentSched.Rows.Add(rowStudentSchedNew)
             ' This is reached only if both IDs converted and the constraints accepted the row.
             tStudentSched.AcceptChanges()
-        Catch eCast As InvalidCastException
+        Catch eCast As FormatException
             MsgBox("Unable to add data: " & eCast.Message, , _
                    "Error parsing data")
             Exit Sub

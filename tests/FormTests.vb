@@ -90,7 +90,9 @@ Public Class FormTests
     <Fact>
     Public Sub AddCourseListsItWithIDsFromZeroAndClearsTheBoxes()
         Assert.Null(AddCourse("CS"))
-        Assert.Null(AddCourse("MATH"))
+        FillCourse("MATH")
+        Fill("txtLength", "1.5")
+        Assert.Null(Click("btnAdd"))
 
         Dim shown As String() = Lines("lstSched")
         Assert.Equal(4, shown.Length)
@@ -99,6 +101,7 @@ Public Class FormTests
         Assert.StartsWith("0" & vbTab & "CS" & vbTab & "101" & vbTab & "MWF" & vbTab, shown(2))
         Assert.EndsWith(vbTab & "50" & vbTab & "3" & vbTab, shown(2))
         Assert.StartsWith("1" & vbTab & "MATH" & vbTab, shown(3))
+        Assert.EndsWith(vbTab & "1.5" & vbTab & "3" & vbTab, shown(3))
         Assert.Equal("", form.Controls("txtDepartment").Text)
     End Sub
 
@@ -144,6 +147,7 @@ Public Class FormTests
         AddStudent("7", "0")
 
         Assert.Equal("Error parsing data", AddStudent("seven", "0"))
+        Assert.Equal("Error parsing data", AddStudent("8", "0.4"))
         Assert.Equal("Data Constraint Violated", AddStudent("8", "5"))
         Assert.Equal("Data Constraint Violated", AddStudent("7", "0"))
         Assert.Equal(3, Lines("lstStudentSched").Length)
