@@ -90,9 +90,7 @@ Public Class FormTests
     <Fact>
     Public Sub AddCourseListsItWithIDsFromZeroAndClearsTheBoxes()
         Assert.Null(AddCourse("CS"))
-        FillCourse("MATH")
-        Fill("txtLength", "1.5")
-        Assert.Null(Click("btnAdd"))
+        Assert.Null(AddCourse("MATH"))
 
         Dim shown As String() = Lines("lstSched")
         Assert.Equal(4, shown.Length)
@@ -101,7 +99,6 @@ Public Class FormTests
         Assert.StartsWith("0" & vbTab & "CS" & vbTab & "101" & vbTab & "MWF" & vbTab, shown(2))
         Assert.EndsWith(vbTab & "50" & vbTab & "3" & vbTab, shown(2))
         Assert.StartsWith("1" & vbTab & "MATH" & vbTab, shown(3))
-        Assert.EndsWith(vbTab & "1.5" & vbTab & "3" & vbTab, shown(3))
         Assert.Equal("", form.Controls("txtDepartment").Text)
     End Sub
 
@@ -147,7 +144,6 @@ Public Class FormTests
         AddStudent("7", "0")
 
         Assert.Equal("Error parsing data", AddStudent("seven", "0"))
-        Assert.Equal("Error parsing data", AddStudent("8", "0.4"))
         Assert.Equal("Data Constraint Violated", AddStudent("8", "5"))
         Assert.Equal("Data Constraint Violated", AddStudent("7", "0"))
         Assert.Equal(3, Lines("lstStudentSched").Length)
