@@ -206,8 +206,8 @@ Public Class frmSchedInput
             tStudentSched.Rows.Add(rowStudentSchedNew)
             ' This is reached only if both IDs converted and the constraints accepted the row.
             tStudentSched.AcceptChanges()
-        Catch eCast As FormatException
-            MsgBox("Unable to add data: " & eCast.Message, , _
+        Catch eFormat As FormatException
+            MsgBox("Unable to add data: " & eFormat.Message, , _
                    "Error parsing data")
             Exit Sub
         Catch eConstraint As InvalidConstraintException
